@@ -15,12 +15,6 @@ Public Class ThermologSet
         Form1.dat(0) = Form1.ComPort.ToString
         Form1.dat(1) = Form1.DispFormat.ToString
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.Close()
-    End Sub
-
-    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
-        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.Close()
     End Sub
 
 End Class

@@ -73,14 +73,17 @@ Friend Module Ui
     ''' <summary>Lays THERMOLOG.dat and THERMOLOG.log (Nothing: no file) and starts the program's Form1.</summary>
     Function StartForm1(dat As String, log As String) As Form1
         THERMOLOG_VB.My.MyProject.Forms.Form1 = Nothing
-        For Each item In {New With {.Name = "THERMOLOG.dat", .Text = dat}, New With {.Name = "THERMOLOG.log", .Text = log}}
-            Dim path = IO.Path.Combine(Folder, item.Name)
-            If item.Text Is Nothing Then File.Delete(path) Else File.WriteAllText(path, item.Text, ShiftJis)
-        Next
+        Lay("THERMOLOG.dat", dat)
+        Lay("THERMOLOG.log", log)
         Dim form = THERMOLOG_VB.My.MyProject.Forms.Form1
         form.Show()
         Return form
     End Function
+
+    Private Sub Lay(name As String, text As String)
+        Dim path = IO.Path.Combine(Folder, name)
+        If text Is Nothing Then File.Delete(path) Else File.WriteAllText(path, text, ShiftJis)
+    End Sub
 
     Function ShiftJis() As Encoding
         Return Encoding.GetEncoding("shift-jis")
