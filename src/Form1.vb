@@ -252,6 +252,16 @@ Public Class Form1
         Dim strTemp As String
         Dim lenTemp As Integer
 
+        ' SerialPort raises this on a worker thread of its own: the call is handed to the form's
+        ' thread, where the controls and the timers that read the counts live, and a port closed
+        ' in the meantime has nothing left to read.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New System.IO.Ports.SerialDataReceivedEventHandler(AddressOf SerialPort1_DataReceived), sender, e)
+            Exit Sub
+        ElseIf Not SerialPort1.IsOpen Then
+            Exit Sub
+        End If
+
         dataDays = ""
         dataPM = ""
 
@@ -275,6 +285,7 @@ Public Class Form1
         End If
 
         For i = 1 To lenTemp Step 1
+            strTemp = Nothing
             strTemp = SerialPort1.ReadTo(nlReceive)
 
             If strTemp Is Nothing Then
@@ -384,7 +395,7 @@ Public Class Form1
             SerialPort1.Write("CTR" & nlTransmit)
             ToolLogRead1_Timer1.Enabled = True
         Catch ex As Exception
-
+            ToolLogRead1_Timer1.Enabled = True
         End Try
     End Sub
 
@@ -436,7 +447,7 @@ Public Class Form1
             SerialPort1.Write("SAR1" & nlTransmit)
             ToolLogRead1_Timer2.Enabled = True
         Catch ex As Exception
-
+            ToolLogRead1_Timer2.Enabled = True
         End Try
     End Sub
 
@@ -457,7 +468,7 @@ Public Class Form1
 
     Private Sub ToolLogRead2()
 
-
+        If mnuFileConnect.Enabled = True Then Exit Sub
         SerialPort1.DiscardInBuffer() '受信バッファを消去
 
         TextBox2.Text = ""
@@ -470,7 +481,7 @@ Public Class Form1
             SerialPort1.Write("SAR2" & nlTransmit)
             ToolLogRead2_Timer1.Enabled = True
         Catch ex As Exception
-
+            ToolLogRead2_Timer1.Enabled = True
         End Try
 
     End Sub
@@ -489,7 +500,7 @@ Public Class Form1
 
     Private Sub ToolLogRead3()
 
-
+        If mnuFileConnect.Enabled = True Then Exit Sub
         SerialPort1.DiscardInBuffer() '受信バッファを消去
 
         TextBox2.Text = ""
@@ -502,7 +513,7 @@ Public Class Form1
             SerialPort1.Write("SAR3" & nlTransmit)
             ToolLogRead3_Timer1.Enabled = True
         Catch ex As Exception
-
+            ToolLogRead3_Timer1.Enabled = True
         End Try
     End Sub
 

@@ -106,11 +106,27 @@ Public Class SerialTests
         Ui.Run(Sub()
                    Join(Records(800))
                    Dim form = StartForm1("0" & vbCrLf & "1" & vbCrLf, "前の記録" & vbCrLf)
+                   ' Before 接続 the port is closed: nothing is asked.
+                   form.mnuToolLogRead2.PerformClick()
                    form.mnuFileConnect.PerformClick()
                    form.mnuToolLogRead2.PerformClick()
                    WaitFor(Function() form.TextBox1.Text <> "前の記録" & vbCrLf, 20)
                    Assert.Equal(Shown(1, 800 - 144, 144) & "前の記録" & vbCrLf, form.TextBox1.Text)
                    Assert.Empty(Seen)
+
+                   ' Outside Mono, SerialPort raises DataReceived on a worker thread of its own, as here:
+                   ' the records still reach the controls on the form's thread alone.
+                   Dim threads As New List(Of Thread)
+                   AddHandler form.TextBox2.TextChanged, Sub() threads.Add(Thread.CurrentThread)
+                   form.mnuToolLogRead2.PerformClick()
+                   Assert.True(SpinWait.SpinUntil(Function() form.SerialPort1.BytesToRead = 144 * 17, 10000))
+                   Dim raise = GetType(IO.Ports.SerialPort).GetMethod("OnDataReceived", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(IO.Ports.SerialDataReceivedEventArgs)}, Nothing)
+                   Dim port As New Thread(Sub() raise.Invoke(form.SerialPort1, {Nothing}))
+                   port.Start()
+                   port.Join()
+                   WaitFor(Function() Not form.DispRenew_Timer1.Enabled, 20)
+                   Assert.Equal(Shown(1, 800 - 144, 144) & Shown(1, 800 - 144, 144) & "前の記録" & vbCrLf, form.TextBox1.Text)
+                   Assert.All(threads, Sub(t) Assert.Same(Thread.CurrentThread, t))
                End Sub)
     End Sub
 
@@ -120,6 +136,7 @@ Public Class SerialTests
                    Dim data = Records(800)
                    Join(data)
                    Dim form = StartForm1(Nothing, "前の記録" & vbCrLf)
+                   form.mnuToolLogRead3.PerformClick()
                    form.mnuFileConnect.PerformClick()
                    form.mnuToolLogRead3.PerformClick()
                    WaitFor(Function() form.TextBox1.Text <> "前の記録" & vbCrLf, 20)
