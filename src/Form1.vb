@@ -393,10 +393,11 @@ Public Class Form1
             ReceiveData = ""
             DataKensuu = 0
             SerialPort1.Write("CTR" & nlTransmit)
-            ToolLogRead1_Timer1.Enabled = True
         Catch ex As Exception
-            ToolLogRead1_Timer1.Enabled = True
+
         End Try
+        ' Started whether or not the request went out, so that a failed write is reported too.
+        ToolLogRead1_Timer1.Enabled = True
     End Sub
 
     Private Sub ToolLogRead1_Timer1_Tick(sender As Object, e As EventArgs) Handles ToolLogRead1_Timer1.Tick
@@ -445,10 +446,10 @@ Public Class Form1
         Try
             ReceiveData = ""
             SerialPort1.Write("SAR1" & nlTransmit)
-            ToolLogRead1_Timer2.Enabled = True
         Catch ex As Exception
-            ToolLogRead1_Timer2.Enabled = True
+
         End Try
+        ToolLogRead1_Timer2.Enabled = True
     End Sub
 
     Private Sub ToolLogRead1_Timer2_Tick(sender As Object, e As EventArgs) Handles ToolLogRead1_Timer2.Tick
@@ -479,10 +480,10 @@ Public Class Form1
         Try
             ReceiveData = ""
             SerialPort1.Write("SAR2" & nlTransmit)
-            ToolLogRead2_Timer1.Enabled = True
         Catch ex As Exception
-            ToolLogRead2_Timer1.Enabled = True
+
         End Try
+        ToolLogRead2_Timer1.Enabled = True
 
     End Sub
 
@@ -511,10 +512,10 @@ Public Class Form1
         Try
             ReceiveData = ""
             SerialPort1.Write("SAR3" & nlTransmit)
-            ToolLogRead3_Timer1.Enabled = True
         Catch ex As Exception
-            ToolLogRead3_Timer1.Enabled = True
+
         End Try
+        ToolLogRead3_Timer1.Enabled = True
     End Sub
 
     Private Sub ToolLogRead3_Timer1_Tick(sender As Object, e As EventArgs) Handles ToolLogRead3_Timer1.Tick
