@@ -248,7 +248,7 @@ Public Class Form1
         Dim dataTemperature As String
         Dim dataPM As String
         Dim i As Integer
-        Dim bytes As Integer
+        Dim dataWeekday As Integer
         Dim strTemp As String
         Dim lenTemp As Integer
 
@@ -311,8 +311,8 @@ Public Class Form1
 
                         ' A weekday outside 0 to 6 matches no case. dataDays then keeps the
                         ' previous record's name, or "" for the first record of this event.
-                        bytes = Mid(strTemp, 7, 2)
-                        Select Case bytes
+                        dataWeekday = Mid(strTemp, 7, 2)
+                        Select Case dataWeekday
                             Case 0
                                 dataDays = "Sun."
                             Case 1
@@ -342,8 +342,8 @@ Public Class Form1
                         dataMonth = Mid(strTemp, 3, 2)
                         dataDay = Mid(strTemp, 5, 2)
 
-                        bytes = Mid(strTemp, 7, 2)
-                        Select Case bytes
+                        dataWeekday = Mid(strTemp, 7, 2)
+                        Select Case dataWeekday
                             Case 0
                                 dataDays = "日"
                             Case 1
