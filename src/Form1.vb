@@ -59,7 +59,7 @@ Public Class Form1
             Loop Until r.Peek() = -1 Or datCtr = 2
         Finally
             If Not r Is Nothing Then
-                DirectCast(r, IDisposable).Dispose()
+                r.Dispose()
             End If
         End Try
 
@@ -571,7 +571,7 @@ Public Class Form1
             Loop Until datCtr > 1
         Finally
             If Not w Is Nothing Then
-                DirectCast(w, IDisposable).Dispose()
+                w.Dispose()
             End If
         End Try
     End Sub
