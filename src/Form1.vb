@@ -52,7 +52,6 @@ Public Class Form1
                 datLine = r.ReadLine()
                 If datLine Is Nothing Then
                 Else
-                    dat(datCtr) = ""
                     dat(datCtr) = datLine
                     datCtr = datCtr + 1
                 End If
@@ -246,7 +245,6 @@ Public Class Form1
         Dim dataMinute As String
         Dim dataDays As String
         Dim dataTemperature As String
-        Dim dataPM As String
         Dim i As Integer
         Dim dataWeekday As Integer
         Dim strTemp As String
@@ -263,7 +261,6 @@ Public Class Form1
         End If
 
         dataDays = ""
-        dataPM = ""
 
         ' Counts only whole records, at 17 bytes each. For example, 40 buffered bytes give 2
         ' records here, and the 6 bytes left over stay in the buffer for the next event.
@@ -368,7 +365,7 @@ Public Class Form1
                         dataTemp = dataTemp & dataSet & vbCrLf
                     End If
                     DataReceiveKonkai = DataReceiveKonkai + 1
-                    ToolStripStatusLabel2.Text = "読み込み件数：" & DataReceiveKonkai.ToString & ""
+                    ToolStripStatusLabel2.Text = "読み込み件数：" & DataReceiveKonkai.ToString
                 End If
             End If
         Next
